@@ -259,6 +259,9 @@ Public Class Form1
         If (JK_Bibliotekax_4.JK_Rejestry.Rejestr_Odczytaj("Dodatkowy filtr SQL towarów złożonych (surowców)", False).ToString.Trim <> "") Then
             Where_Towar = Where_Towar & " and (" & JK_Bibliotekax_4.JK_Rejestry.Rejestr_Odczytaj("Dodatkowy filtr SQL towarów złożonych (surowców)", False).ToString.Trim & ") "
         End If
+        ' Collapsing moves a selection inside the tree to the root, which Clear then drops; Mono's
+        ' Clear would otherwise leave a removed recipe node selected.
+        If Me.TreeView_Receptury.Nodes.Count > 0 Then Me.TreeView_Receptury.Nodes(0).Collapse()
         Me.TreeView_Receptury.Nodes.Clear()
         Me.TreeView_Receptury.Nodes.Add("-1", "Towary złożone z recepturami (surowce)")
         If Me.TextBox_TZ_Filtruj.Text.Trim <> "" Then Where_Towar = Where_Towar & " and (Twr_Kod like '%" & Me.TextBox_TZ_Filtruj.Text.Trim.Replace("'", "''") & "%' or Twr_EAN like '%" & Me.TextBox_TZ_Filtruj.Text.Trim.Replace("'", "''") & "%' or  Twr_Nazwa like '%" & Me.TextBox_TZ_Filtruj.Text.Trim.Replace("'", "''") & "%' ) "
@@ -292,8 +295,8 @@ Public Class Form1
         For Each Trow As DataRow In T_Towary.Rows
             Me.TreeView_Receptury.Nodes(0).Nodes.Add("TZ_" & Trow.Item("Twr_TwrId"), IIf(Pokazuj_Kod, Trow.Item("Kod"), "") & IIf(Pokazuj_EAN, Trow.Item("EAN"), "") & IIf(Trow.Item("Nazwa").ToString.Trim = "" And Pokazuj_Kod, Trow.Item("KOD"), Trow.Item("Nazwa")))
             T_Receptury = JK_Bibliotekax_4.Module_JK_Tabele.Tabela_Select("PdR_PdRId, PdR_TwrId, '[' + PdR_Kod +'] '+ PdR_Nazwa as Nazwa, PdR_Domyslna", "CDN.ProdReceptury", "PdR_TwrId = " & Trow.Item("Twr_TwrId"), "PdR_TwrId, PdR_Kod", False, 0)
-            Dim dodaj_Nody As Boolean = True
             For Each TRrow As DataRow In T_Receptury.Rows
+                Dim dodaj_Nody As Boolean = True
                 ' Recipes are queried by this product's id, so Find returns the product node just
                 ' added.
                 Dim Nody As TreeNode() = Me.TreeView_Receptury.Nodes.Find("TZ_" & TRrow.Item("PdR_TwrId"), True)
@@ -316,8 +319,7 @@ Public Class Form1
                 ' the quantity dialog.
                 pomNode.Tag = T_Receptury_Skladniki.Select()
                 Nody(0).Nodes.Add(pomNode)
-                ' A recipe node is removed unless a component with Braki > 0 has been seen for
-                ' this product; dodaj_Nody is set once per product, not per recipe.
+                ' A recipe node is removed unless one of its own components has Braki > 0.
                 If Me.RadioButton_TZ_BrakProduktuNaDzien.Checked Then
                     For Each re As DataRow In CType(pomNode.Tag, DataRow())
                         If JK_Bibliotekax_4.Module_JK_Funkcje.JK_Null(re.Item("Braki"), 0) > 0 Then

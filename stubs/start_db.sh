@@ -1,0 +1,23 @@
+#!/usr/bin/env bash
+# Starts the stand-in company database (PostgreSQL, port 5433, data in $JK_PGDATA) on this
+# machine and loads stubs/baza.sql into the database jk_optima when it is not there yet;
+# with --fresh it loads it anew. src/App.config points the program at it.
+set -e
+cd "$(dirname "$0")"
+DANE=${JK_PGDATA:-/tmp/jk_optima_pg}
+BIN=$(ls -d /usr/lib/postgresql/*/bin | tail -n 1)
+jako() { if [ "$(id -u)" = 0 ]; then runuser -u postgres -- "$@"; else "$@"; fi; }
+if [ ! -f "$DANE/PG_VERSION" ]; then
+  mkdir -p "$DANE"
+  [ "$(id -u)" = 0 ] && chown postgres "$DANE"
+  jako "$BIN/initdb" -D "$DANE" -U postgres -A trust >/dev/null
+fi
+if ! jako "$BIN/pg_ctl" -D "$DANE" status >/dev/null 2>&1; then
+  jako "$BIN/pg_ctl" -D "$DANE" -l "$DANE/log" -w -o "-p 5433 -k /tmp" start >/dev/null
+fi
+PSQL="env PGOPTIONS=-cclient_min_messages=warning $BIN/psql -h localhost -p 5433 -U postgres -v ON_ERROR_STOP=1 -q"
+if [ "$1" = "--fresh" ]; then $PSQL -c "DROP DATABASE IF EXISTS jk_optima WITH (FORCE)"; fi
+if ! $PSQL -tAc "SELECT 1 FROM pg_database WHERE datname = 'jk_optima'" | grep -q 1; then
+  $PSQL -c "CREATE DATABASE jk_optima"
+  $PSQL -d jk_optima -f baza.sql
+fi

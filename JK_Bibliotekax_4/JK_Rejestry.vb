@@ -13,7 +13,8 @@ Public Module JK_Rejestry
     ''' </summary>
     Public Function Rejestr_Odczytaj(ByVal Nazwa As String, ByVal Wspolny As Boolean) As Object
         Using Rejestr As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(Klucz)
-            If Rejestr IsNot Nothing AndAlso Rejestr.GetValue(Nazwa) IsNot Nothing Then Return Rejestr.GetValue(Nazwa)
+            Dim Wartosc As Object = Rejestr?.GetValue(Nazwa)
+            If Wartosc IsNot Nothing Then Return Wartosc
         End Using
         Dim Parametr As JK_Struktury.MyApp_Par_Dodatkowe_Class.Par_Dodatkowy = JK_Module1.MyApp_Par_Dodatkowe.Lista.Find(Function(p) p.Nazwa = Nazwa)
         Return If(Parametr Is Nothing, "", Parametr.Wartosc_Domyslna)

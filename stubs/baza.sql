@@ -1,31 +1,33 @@
 -- STAND-IN for the ERP's company database (SQL Server), which can't be had here: PostgreSQL with
 -- the CDN tables and columns that the program and the stand-in ERP objects read and write, the
 -- dbo schema for dbo.JK_DostepneMagTwr, the + on text that the given T-SQL uses, and a small
--- sample company. Loaded by stubs/start_db.sh.
+-- sample company. Its text columns are citext, so that they compare and sort without regard to case,
+-- as the company database's usual collation does. Loaded by stubs/start_db.sh.
 
+CREATE EXTENSION citext;
 CREATE SCHEMA cdn;
 CREATE SCHEMA dbo;
 CREATE OPERATOR public.+ (LEFTARG = text, RIGHTARG = text, FUNCTION = textcat);
 
-CREATE TABLE cdn.magazyny (mag_magid int PRIMARY KEY, mag_symbol varchar(20) NOT NULL UNIQUE, mag_nazwa varchar(50) NOT NULL);
-CREATE TABLE cdn.towary (twr_twrid int PRIMARY KEY, twr_kod varchar(50) NOT NULL, twr_ean varchar(20) NOT NULL DEFAULT '', twr_nazwa varchar(255) NOT NULL,
-  twr_typ smallint NOT NULL, twr_produkt smallint NOT NULL, twr_nieaktywny smallint NOT NULL DEFAULT 0, twr_jm varchar(10) NOT NULL, twr_twcnumer int NOT NULL DEFAULT 2);
-CREATE TABLE cdn.twrceny (twc_twrid int NOT NULL REFERENCES cdn.towary, twc_twcnumer int NOT NULL, twc_wartosc numeric(15,2) NOT NULL, twc_waluta varchar(3) NOT NULL DEFAULT 'PLN',
+CREATE TABLE cdn.magazyny (mag_magid int PRIMARY KEY, mag_symbol citext NOT NULL UNIQUE, mag_nazwa citext NOT NULL);
+CREATE TABLE cdn.towary (twr_twrid int PRIMARY KEY, twr_kod citext NOT NULL, twr_ean citext NOT NULL DEFAULT '', twr_nazwa citext NOT NULL,
+  twr_typ smallint NOT NULL, twr_produkt smallint NOT NULL, twr_nieaktywny smallint NOT NULL DEFAULT 0, twr_jm citext NOT NULL, twr_twcnumer int NOT NULL DEFAULT 2);
+CREATE TABLE cdn.twrceny (twc_twrid int NOT NULL REFERENCES cdn.towary, twc_twcnumer int NOT NULL, twc_wartosc numeric(15,2) NOT NULL, twc_waluta citext NOT NULL DEFAULT 'PLN',
   PRIMARY KEY (twc_twrid, twc_twcnumer));
-CREATE TABLE cdn.prodreceptury (pdr_pdrid int PRIMARY KEY, pdr_twrid int NOT NULL REFERENCES cdn.towary, pdr_kod varchar(40) NOT NULL, pdr_nazwa varchar(255) NOT NULL,
-  pdr_domyslna smallint NOT NULL, pdr_ilosc numeric(15,4) NOT NULL, pdr_jm varchar(10) NOT NULL);
+CREATE TABLE cdn.prodreceptury (pdr_pdrid int PRIMARY KEY, pdr_twrid int NOT NULL REFERENCES cdn.towary, pdr_kod citext NOT NULL, pdr_nazwa citext NOT NULL,
+  pdr_domyslna smallint NOT NULL, pdr_ilosc numeric(15,4) NOT NULL, pdr_jm citext NOT NULL);
 CREATE TABLE cdn.prodskladniki (pds_pdsid int PRIMARY KEY, pds_pdrid int NOT NULL REFERENCES cdn.prodreceptury, pds_twrid int NOT NULL REFERENCES cdn.towary,
-  pds_magid int NOT NULL REFERENCES cdn.magazyny, pds_ilosc numeric(15,4) NOT NULL, pds_jm varchar(10) NOT NULL, pds_iloscjm numeric(15,4) NOT NULL, pds_prodid int REFERENCES cdn.towary);
+  pds_magid int NOT NULL REFERENCES cdn.magazyny, pds_ilosc numeric(15,4) NOT NULL, pds_jm citext NOT NULL, pds_iloscjm numeric(15,4) NOT NULL, pds_prodid int REFERENCES cdn.towary);
 -- Stock received into a warehouse on a date, and quantities reserved for release by a date.
 CREATE TABLE cdn.twrzasoby (twz_twrid int NOT NULL REFERENCES cdn.towary, twz_magid int NOT NULL REFERENCES cdn.magazyny, twz_ilosc numeric(15,4) NOT NULL, twz_data date NOT NULL);
 CREATE TABLE cdn.rezerwacje (rez_twrid int NOT NULL REFERENCES cdn.towary, rez_magid int NOT NULL REFERENCES cdn.magazyny, rez_ilosc numeric(15,4) NOT NULL, rez_datarealizacji date NOT NULL);
-CREATE TABLE cdn.kontrahenci (knt_kntid int PRIMARY KEY, knt_kod varchar(50) NOT NULL);
-CREATE TABLE cdn.dokdefinicje (ddf_ddfid int PRIMARY KEY, ddf_symbol varchar(10) NOT NULL UNIQUE, ddf_nazwa varchar(50) NOT NULL);
+CREATE TABLE cdn.kontrahenci (knt_kntid int PRIMARY KEY, knt_kod citext NOT NULL);
+CREATE TABLE cdn.dokdefinicje (ddf_ddfid int PRIMARY KEY, ddf_symbol citext NOT NULL UNIQUE, ddf_nazwa citext NOT NULL);
 -- Warehouse documents (header and lines) and the links between documents.
 CREATE TABLE cdn.tranag (trn_trnid serial PRIMARY KEY, trn_ddfid int NOT NULL REFERENCES cdn.dokdefinicje, trn_typdokumentu int NOT NULL, trn_rodzaj int NOT NULL,
-  trn_numernr int NOT NULL, trn_numerpelny varchar(30) NOT NULL, trn_datadok date NOT NULL, trn_datawys date NOT NULL, trn_bufor smallint NOT NULL, trn_podid int REFERENCES cdn.kontrahenci);
+  trn_numernr int NOT NULL, trn_numerpelny citext NOT NULL, trn_datadok date NOT NULL, trn_datawys date NOT NULL, trn_bufor smallint NOT NULL, trn_podid int REFERENCES cdn.kontrahenci);
 CREATE TABLE cdn.traelem (tre_treid serial PRIMARY KEY, tre_trnid int NOT NULL REFERENCES cdn.tranag, tre_twrid int NOT NULL REFERENCES cdn.towary, tre_ilosc numeric(15,4) NOT NULL,
-  tre_jm varchar(10), tre_cena numeric(15,2) NOT NULL, tre_magid int NOT NULL REFERENCES cdn.magazyny, tre_twropis varchar(1024));
+  tre_jm citext, tre_cena numeric(15,2) NOT NULL, tre_magid int NOT NULL REFERENCES cdn.magazyny, tre_twropis citext);
 CREATE TABLE cdn.tranagrelacje (trr_trrid serial PRIMARY KEY, trr_trntyp int NOT NULL, trr_trnid int NOT NULL, trr_fatyp int NOT NULL, trr_faid int NOT NULL, trr_flaga smallint NOT NULL);
 
 INSERT INTO cdn.magazyny VALUES (1, 'MAGAZYN', 'Magazyn główny'), (2, 'CHLODNIA', 'Chłodnia');

@@ -25,7 +25,7 @@ Public Class Test_Drzewo_i_Siatka
     <Fact>
     Public Sub Filtr_drzewa_zostawia_towary_o_kodzie_EAN_lub_nazwie_z_tekstem()
         Dim Okno As Form1 = Uruchom()
-        Okno.TextBox_TZ_Filtruj.Text = "zagrod"
+        Okno.TextBox_TZ_Filtruj.Text = "ZAGROD"
         Klawisz(Okno.TextBox_TZ_Filtruj, Keys.Enter)
         Assert.Equal({"[Kura_Zagrodowa] [5900000000028] Kura zagrodowa: [KZ-1] Tuszka (2); [KZ-2] Elementy (3)"}, Drzewo(Okno))
         Okno.TextBox_TZ_Filtruj.Text = "0000011"

@@ -1,7 +1,8 @@
 #!/usr/bin/env bash
 # Starts the stand-in company database (PostgreSQL, port 5433, data in $JK_PGDATA) on this
 # machine and loads stubs/baza.sql into the database jk_optima when it is not there yet;
-# with --fresh it loads it anew. src/App.config points the program at it.
+# with --fresh it loads it anew. src/App.config points the program at it. The cluster is UTF8
+# in C.UTF-8 whatever the caller's locale, so that citext folds the case of Polish letters too.
 set -e
 cd "$(dirname "$0")"
 DANE=${JK_PGDATA:-/tmp/jk_optima_pg}
@@ -10,7 +11,7 @@ jako() { if [ "$(id -u)" = 0 ]; then runuser -u postgres -- "$@"; else "$@"; fi;
 if [ ! -f "$DANE/PG_VERSION" ]; then
   mkdir -p "$DANE"
   [ "$(id -u)" = 0 ] && chown postgres "$DANE"
-  jako "$BIN/initdb" -D "$DANE" -U postgres -A trust >/dev/null
+  jako "$BIN/initdb" -D "$DANE" -U postgres -A trust -E UTF8 --locale=C.UTF-8 >/dev/null
 fi
 if ! jako "$BIN/pg_ctl" -D "$DANE" status >/dev/null 2>&1; then
   jako "$BIN/pg_ctl" -D "$DANE" -l "$DANE/log" -w -o "-p 5433 -k /tmp" start >/dev/null

@@ -25,13 +25,13 @@ Public Class Test_Drzewo_i_Siatka
     <Fact>
     Public Sub Filtr_drzewa_zostawia_towary_o_kodzie_EAN_lub_nazwie_z_tekstem()
         Dim Okno As Form1 = Uruchom()
-        Okno.TextBox_TZ_Filtruj.Text = "ZAGROD"
+        Okno.TextBox_TZ_Filtruj.Text = "CAŁA"
         Klawisz(Okno.TextBox_TZ_Filtruj, Keys.Enter)
-        Assert.Equal({"[Kura_Zagrodowa] [5900000000028] Kura zagrodowa: [KZ-1] Tuszka (2); [KZ-2] Elementy (3)"}, Drzewo(Okno))
-        Okno.TextBox_TZ_Filtruj.Text = "0000011"
+        Assert.Equal({"[Kura_Cala] [5900000000011] Kura cała: [KC-1] Rozbiór pełny (4); [KC-2] Ćwiartki (2)"}, Drzewo(Okno))
+        Okno.TextBox_TZ_Filtruj.Text = "0000028"
         Okno.Button_Filtruj_TZ.PerformClick()
         Assert.Equal(1, Drzewo(Okno).Length)
-        Assert.StartsWith("[Kura_Cala]", Drzewo(Okno)(0))
+        Assert.StartsWith("[Kura_Zagrodowa]", Drzewo(Okno)(0))
     End Sub
 
     <Fact>

@@ -137,12 +137,12 @@ Public Class Form1
     ''' <summary>
     ''' Ticks only LightGreen nodes, descending through the whole subtree.
     ''' </summary>
-    Private Sub zaznaczTree(ByVal pomNode As TreeNode)
+    Private Sub zaznaczTree(ByVal pomNode As TreeNode, Optional ByVal Zaznacz As Boolean = True)
         Zaznaczanie = True
         For Each Nox As TreeNode In pomNode.Nodes
-            If Nox.BackColor = Color.LightGreen Then Nox.Checked = True
+            If Nox.BackColor = Color.LightGreen Then Nox.Checked = Zaznacz
             If Nox.Nodes.Count > 0 Then
-                zaznaczTree(Nox)
+                zaznaczTree(Nox, Zaznacz)
             End If
         Next
         Zaznaczanie = False
@@ -205,7 +205,7 @@ Public Class Form1
         End If
 
         If TextBox_Towary_Filtruj.Text.Trim <> "" Then
-            Dim pomTBL As DataTable = Me.DGV_Towary.DataSource
+            Dim pomTBL As DataTable = Tabela__
             If Not IsNothing(pomTBL) Then
                 ' Quotes are doubled because the text goes into a DataTable.Select string literal;
                 ' an empty result binds Nothing and clears the grid.
@@ -230,8 +230,8 @@ Public Class Form1
 
             ' A manual price or quantity is used only when above zero; zero falls back to the
             ' computed value. Example: IloscRW 2, IloscJMpods0 0.5, Cena 10, no manual values
-            ' gives IloscJMpods 1.0 and Wartosc Round(2 × 10 × 1.0, 2) = 20.00.
-            wrs.Cells("DGV_Towary_Wartosc").Value = Math.Round(wrs.Cells("DGV_Towary_IloscRW").Value * IIf(wrs.Cells("DGV_Towary_CenaZreki").Value > 0, wrs.Cells("DGV_Towary_CenaZreki").Value, wrs.Cells("DGV_Towary_Cena").Value) * IIf(wrs.Cells("DGV_Towary_IloscZreki").Value > 0, wrs.Cells("DGV_Towary_IloscZreki").Value, wrs.Cells("DGV_Towary_IloscJMpods").Value), 2, MidpointRounding.AwayFromZero)
+            ' gives IloscJMpods 1.0 and Wartosc Round(10 × 1.0, 2) = 10.00.
+            wrs.Cells("DGV_Towary_Wartosc").Value = Math.Round(IIf(wrs.Cells("DGV_Towary_CenaZreki").Value > 0, wrs.Cells("DGV_Towary_CenaZreki").Value, wrs.Cells("DGV_Towary_Cena").Value) * IIf(wrs.Cells("DGV_Towary_IloscZreki").Value > 0, wrs.Cells("DGV_Towary_IloscZreki").Value, wrs.Cells("DGV_Towary_IloscJMpods").Value), 2, MidpointRounding.AwayFromZero)
 
         Next
         DGV_Towary.ClearSelection()
@@ -347,11 +347,11 @@ Public Class Form1
     End Sub
 
     Private Sub TreeView_Receptury_AfterCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView_Receptury.AfterCheck
-        ' Checking a node with children ticks its default recipes; Zaznaczanie stops the
-        ' AfterCheck events raised by those ticks from cascading again.
+        ' Checking or unchecking a node with children ticks or unticks its default recipes;
+        ' Zaznaczanie stops the AfterCheck events raised by those ticks from cascading again.
         If Not Zaznaczanie Then
             If e.Node.Nodes.Count <> 0 Then
-                zaznaczTree(e.Node)
+                zaznaczTree(e.Node, e.Node.Checked)
             End If
         End If
         If e.Node.Checked Then
@@ -373,10 +373,10 @@ Public Class Form1
                     pom.Label_Grupy.Text = e.Node.Text
                     pom.NumericUpDown.DecimalPlaces = 4
                     ' The dialog accepts 0.0001 to 9,999,999 with four decimals; the default is
-                    ' the first component row's IloscSurowca.
+                    ' the first component row's IloscSurowca, or 1 for a recipe with no rows.
                     pom.NumericUpDown.Minimum = 0.0001D
                     pom.NumericUpDown.Maximum = 9999999
-                    If Not IsNothing(e.Node.Tag) Then
+                    If Not IsNothing(e.Node.Tag) AndAlso e.Node.Tag.Length > 0 Then
                         pom.NumericUpDown.Value = e.Node.Tag(0).item("IloscSurowca")
                     Else
                         pom.NumericUpDown.Value = 1
@@ -476,7 +476,7 @@ Public Class Form1
                             wrsTMP.Cells("DGV_Towary_Ilosc").Value = wrsTMP.Cells("DGV_Towary_Ilosc0").Value * wrsTMP.Cells("DGV_Towary_IloscRW").Value
                             wrsTMP.Cells("DGV_Towary_IloscJMpods").Value = wrsTMP.Cells("DGV_Towary_IloscJMpods0").Value * wrsTMP.Cells("DGV_Towary_IloscRW").Value
 
-                            wrsTMP.Cells("DGV_Towary_Wartosc").Value = Math.Round(wrsTMP.Cells("DGV_Towary_IloscRW").Value * IIf(wrsTMP.Cells("DGV_Towary_CenaZreki").Value > 0, wrsTMP.Cells("DGV_Towary_CenaZreki").Value, wrsTMP.Cells("DGV_Towary_Cena").Value) * IIf(wrsTMP.Cells("DGV_Towary_IloscZreki").Value > 0, wrsTMP.Cells("DGV_Towary_IloscZreki").Value, wrsTMP.Cells("DGV_Towary_IloscJMpods").Value), 2, MidpointRounding.AwayFromZero)
+                            wrsTMP.Cells("DGV_Towary_Wartosc").Value = Math.Round(IIf(wrsTMP.Cells("DGV_Towary_CenaZreki").Value > 0, wrsTMP.Cells("DGV_Towary_CenaZreki").Value, wrsTMP.Cells("DGV_Towary_Cena").Value) * IIf(wrsTMP.Cells("DGV_Towary_IloscZreki").Value > 0, wrsTMP.Cells("DGV_Towary_IloscZreki").Value, wrsTMP.Cells("DGV_Towary_IloscJMpods").Value), 2, MidpointRounding.AwayFromZero)
 
                         End If
                     Next
@@ -491,7 +491,7 @@ Public Class Form1
                             wrsTMP.Cells("DGV_Towary_Ilosc").Value = wrsTMP.Cells("DGV_Towary_Ilosc0").Value * wrsTMP.Cells("DGV_Towary_IloscRW").Value
                             wrsTMP.Cells("DGV_Towary_IloscJMpods").Value = wrsTMP.Cells("DGV_Towary_IloscJMpods0").Value * wrsTMP.Cells("DGV_Towary_IloscRW").Value
 
-                            wrsTMP.Cells("DGV_Towary_Wartosc").Value = Math.Round(wrsTMP.Cells("DGV_Towary_IloscRW").Value * IIf(wrsTMP.Cells("DGV_Towary_CenaZreki").Value > 0, wrsTMP.Cells("DGV_Towary_CenaZreki").Value, wrsTMP.Cells("DGV_Towary_Cena").Value) * IIf(wrsTMP.Cells("DGV_Towary_IloscZreki").Value > 0, wrsTMP.Cells("DGV_Towary_IloscZreki").Value, wrsTMP.Cells("DGV_Towary_IloscJMpods").Value), 2, MidpointRounding.AwayFromZero)
+                            wrsTMP.Cells("DGV_Towary_Wartosc").Value = Math.Round(IIf(wrsTMP.Cells("DGV_Towary_CenaZreki").Value > 0, wrsTMP.Cells("DGV_Towary_CenaZreki").Value, wrsTMP.Cells("DGV_Towary_Cena").Value) * IIf(wrsTMP.Cells("DGV_Towary_IloscZreki").Value > 0, wrsTMP.Cells("DGV_Towary_IloscZreki").Value, wrsTMP.Cells("DGV_Towary_IloscJMpods").Value), 2, MidpointRounding.AwayFromZero)
 
                         End If
                     Next
@@ -503,7 +503,7 @@ Public Class Form1
 
             DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_Ilosc").Value = DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_Ilosc0").Value * DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_IloscRW").Value
             DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_IloscJMpods").Value = DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_IloscJMpods0").Value * DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_IloscRW").Value
-            DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_Wartosc").Value = Math.Round(DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_IloscRW").Value * IIf(DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_CenaZreki").Value > 0, DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_CenaZreki").Value, DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_Cena").Value) * IIf(DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_IloscZreki").Value > 0, DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_IloscZreki").Value, DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_IloscJMpods").Value), 2, MidpointRounding.AwayFromZero)
+            DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_Wartosc").Value = Math.Round(IIf(DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_CenaZreki").Value > 0, DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_CenaZreki").Value, DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_Cena").Value) * IIf(DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_IloscZreki").Value > 0, DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_IloscZreki").Value, DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_IloscJMpods").Value), 2, MidpointRounding.AwayFromZero)
 
         Catch ex As Exception
             DGV_Towary.Rows(e.RowIndex).Cells("DGV_Towary_IloscZreki").Value = 0
@@ -543,9 +543,9 @@ Public Class Form1
                     If JK_Bibliotekax_4.JK_Rejestry.Rejestr_Odczytaj("Czy wyciągać dokumenty z bufora <Tak/Nie>", False).ToString.Trim.ToUpper = "TAK" Then
                         DokID_RW.Bufor = 0
                     End If
-                    ' Any selected tree node takes this branch, even with several recipes ticked;
-                    ' it writes a single RW line taken from the first grid row.
-                    If TypeOf (Me.TreeView_Receptury.SelectedNode) Is TreeNode Then
+                    ' With no recipe ticked the grid holds the selected node's rows, so a single RW
+                    ' line is taken from the first grid row.
+                    If TypeOf (Me.TreeView_Receptury.SelectedNode) Is TreeNode And Lista_Zaznaczonych.Count = 0 Then
                         Dim Wr As DataGridViewRow = DGV_Towary.Rows(0)
                         Dim NewPositionRW As CDNHlmn.ElementHaMagClass
                         NewPositionRW = DokID_RW.Elementy.AddNew
@@ -615,7 +615,7 @@ Public Class Form1
                             NewPositionUsl.CenaT = IIf(wrs.Cells("DGV_Towary_CenaZreki").Value > 0, wrs.Cells("DGV_Towary_CenaZreki").Value, wrs.Cells("DGV_Towary_Cena").Value)
                             Dim Magazyn As CDNHlmn.MagazynClass = JK_OPT_Sesja.CreateObject("CDN.Magazyny").Item("Mag_Symbol='" & wrs.Cells("DGV_Towary_Magazyn").Value & "'")
                             NewPositionUsl.MagID = Magazyn.ID
-                            If TypeOf (Me.TreeView_Receptury.SelectedNode) Is TreeNode Then
+                            If TypeOf (Me.TreeView_Receptury.SelectedNode) Is TreeNode And Lista_Zaznaczonych.Count = 0 Then
                                 NewPositionUsl.TowarOpis = "surowiec: " & JK_OPT_Sesja.CreateObject("CDN.Towary").Item("Twr_TwrID=" & CInt(wrs.Cells("DGV_Towary_IDsurowca").Value)).Kod & vbNewLine & "receptura: " & Me.TreeView_Receptury.SelectedNode.Text
                             Else
                                 NewPositionUsl.TowarOpis = "surowiec: " & JK_OPT_Sesja.CreateObject("CDN.Towary").Item("Twr_TwrID=" & CInt(wrs.Cells("DGV_Towary_IDsurowca").Value)).Kod & vbNewLine & "receptura: " & wrs.Cells("DGV_Towary_Receptura").Value

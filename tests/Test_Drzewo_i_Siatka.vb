@@ -95,6 +95,11 @@ Public Class Test_Drzewo_i_Siatka
         Okno.TextBox_Towary_Filtruj.Text = "nic takiego"
         Okno.Button_Filtruj_Towary.PerformClick()
         Assert.Equal(0, Okno.DGV_Towary.Rows.Count)
+        ' The filter also keeps to its text the rows of recipes ticked afterwards.
+        Okno.TextBox_Towary_Filtruj.Text = "udko"
+        Wezel(Okno, "R_1").Checked = True
+        Wezel(Okno, "R_3").Checked = True
+        Assert.Equal({"[KC-1] Rozbiór pełny (4)", "[KZ-1] Tuszka (2)"}, Okno.DGV_Towary.Rows.Cast(Of DataGridViewRow).Select(Function(w) w.Cells("DGV_Towary_Receptura").Value).ToArray())
     End Sub
 
     <Fact>
@@ -120,7 +125,8 @@ Public Class Test_Drzewo_i_Siatka
         Dim Udko As DataGridViewRow = Wiersz(Okno, "Udko")
         Assert.Equal(3D, CDec(Udko.Cells("DGV_Towary_IloscRW").Value))
         Assert.Equal(1.2D, CDec(Udko.Cells("DGV_Towary_IloscJMpods").Value))
-        Assert.Equal(43.2D, CDec(Udko.Cells("DGV_Towary_Wartosc").Value))
+        Assert.Equal(14.4D, CDec(Udko.Cells("DGV_Towary_Wartosc").Value))
+        Assert.Equal(14D, CDec(Filet.Cells("DGV_Towary_Wartosc").Value))
         Edytuj(Filet, "DGV_Towary_IloscRW", "0")
         Assert.Equal(1D, CDec(Udko.Cells("DGV_Towary_IloscRW").Value))
         Assert.Equal(Color.Red, Udko.Cells("DGV_Towary_IloscRW").Style.BackColor)
@@ -135,6 +141,7 @@ Public Class Test_Drzewo_i_Siatka
         Assert.Equal(4, Okno.DGV_Towary.Rows.Count)
         Assert.Equal("[KC-1] Rozbiór pełny (4)", Wiersz(Okno, "Filet").Cells("DGV_Towary_Receptura").Value)
         Assert.Equal(0.6D, CDec(Wiersz(Okno, "Filet").Cells("DGV_Towary_Ilosc").Value))
+        Assert.Equal(16.8D, CDec(Wiersz(Okno, "Filet").Cells("DGV_Towary_Wartosc").Value))
         ' A cancelled dialog keeps the tick with quantity 1.
         Wezel(Okno, "R_4").Checked = True
         Assert.Equal(7, Okno.DGV_Towary.Rows.Count)
@@ -150,6 +157,24 @@ Public Class Test_Drzewo_i_Siatka
         Assert.Equal(6, Okno.DGV_Towary.Rows.Count)
         Assert.Equal({"[KC-1] Rozbiór pełny (4)", "[KZ-1] Tuszka (2)"}, Okno.DGV_Towary.Rows.Cast(Of DataGridViewRow).Select(Function(w) w.Cells("DGV_Towary_Receptura").Value).Distinct().ToArray())
         Assert.Equal(4, Dialogi.Count)
+        Wezel(Okno, "TZ_1").Checked = True
+        Wezel(Okno, "TZ_1").Checked = False
+        Assert.False(Wezel(Okno, "R_1").Checked)
+        Assert.Equal(2, Okno.DGV_Towary.Rows.Count)
+        Assert.Equal(4, Dialogi.Count)
+    End Sub
+
+    <Fact>
+    Public Sub Receptura_bez_skladnikow_pyta_o_ilosc_surowca()
+        Zapytanie("INSERT INTO cdn.prodreceptury VALUES (7, 1, 'KC-3', 'Pusta', 0, 1, 'szt')")
+        Try
+            Dim Okno As Form1 = Uruchom()
+            Wezel(Okno, "R_7").Checked = True
+            Assert.Equal("Podaj ilość surowca|[KC-3] Pusta (0)", Assert.Single(Dialogi))
+            Assert.Equal(0, Okno.DGV_Towary.Rows.Count)
+        Finally
+            Zapytanie("DELETE FROM cdn.prodreceptury WHERE pdr_pdrid = 7")
+        End Try
     End Sub
 
     <Fact>

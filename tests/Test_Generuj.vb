@@ -55,18 +55,19 @@ Public Class Test_Generuj
     End Sub
 
     <Fact>
-    Public Sub Zaznaczone_receptury_bez_wybranej_daja_pozycje_RW_kazdej()
+    Public Sub Zaznaczone_receptury_daja_pozycje_RW_kazdej_takze_przy_wybranym_wezle()
         JK_Bibliotekax_4.Module_JK_Licencja._Czy_Wersja_Demo = False
         Dim Okno As Form1 = Uruchom()
         Odpowiedzi.Enqueue(Ilosc(1))
         Odpowiedzi.Enqueue(Ilosc(2))
         Wezel(Okno, "R_1").Checked = True
         Wezel(Okno, "R_3").Checked = True
-        Assert.Null(Okno.TreeView_Receptury.SelectedNode)
+        Okno.TreeView_Receptury.SelectedNode = Wezel(Okno, "R_2")
         Okno.Button_Generuj.PerformClick()
 
         Assert.Equal({"1 1.0000 szt 0.00 1 dla receptury: [KC-1] Rozbiór pełny (4)", "2 2.0000 szt 0.00 1 dla receptury: [KZ-1] Tuszka (2)"}, Pozycje("RW/1/2026"))
         Assert.Equal({"6 0.3000", "7 0.4000", "8 0.1500", "7 1.2000", "9 1.0000"}, Pozycje("PW/1/2026").Select(Function(p) String.Join(" ", p.Split(" "c).Take(2))))
+        Assert.EndsWith("receptura: [KZ-1] Tuszka (2)", Pozycje("PW/1/2026").Last())
     End Sub
 
     <Fact>

@@ -105,7 +105,7 @@ Public Class Form1
     ''' The date picker is enabled only in this mode; the handler also runs on uncheck to disable
     ''' it.
     ''' </summary>
-    Private Sub RadioButton_TZ_BrakSurowcaNaDzien_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton_TZ_BrakProduktuNaDzien.CheckedChanged
+    Private Sub RadioButton_TZ_BrakProduktuNaDzien_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton_TZ_BrakProduktuNaDzien.CheckedChanged
         If _load Then
             Exit Sub
         End If
@@ -153,7 +153,7 @@ Public Class Form1
         Wczytaj_Dane_Towary("")
     End Sub
 
-    Private Sub Button_Filtruj_PWP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Filtruj_TZ.Click
+    Private Sub Button_Filtruj_TZ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Filtruj_TZ.Click
         Lista_Zaznaczonych = New ArrayList
         Wczytaj_Dane()
         Wczytaj_Dane_Towary("")

@@ -604,24 +604,24 @@ Public Class Form1
                     ' Only rows whose Twr_Typ equals 1 go onto PW; other rows are skipped.
                     For Each wrs As DataGridViewRow In DGV_Towary.Rows
                         If wrs.Cells("DGV_Towary_TWR_USL").Value = 1 Then
-                            Dim NewPositionUsl As CDNHlmn.ElementHaMagClass
-                            NewPositionUsl = DokID_PW.Elementy.AddNew
+                            Dim NewPositionPW As CDNHlmn.ElementHaMagClass
+                            NewPositionPW = DokID_PW.Elementy.AddNew
                             ' Quantity and price follow the same rule as the grid: the manual
                             ' value when above zero, else the computed one. The warehouse comes
                             ' from the component's own Mag_Symbol.
-                            NewPositionUsl.Ilosc = IIf(wrs.Cells("DGV_Towary_IloscZreki").Value > 0, wrs.Cells("DGV_Towary_IloscZreki").Value, wrs.Cells("DGV_Towary_IloscJMpods").Value)
-                            NewPositionUsl.Towar = JK_OPT_Sesja.CreateObject("CDN.Towary").Item("Twr_TwrID=" & CInt(wrs.Cells("DGV_Towary_id").Value))
-                            NewPositionUsl.JM = wrs.Cells("DGV_Towary_JM_pods").Value
-                            NewPositionUsl.CenaT = IIf(wrs.Cells("DGV_Towary_CenaZreki").Value > 0, wrs.Cells("DGV_Towary_CenaZreki").Value, wrs.Cells("DGV_Towary_Cena").Value)
+                            NewPositionPW.Ilosc = IIf(wrs.Cells("DGV_Towary_IloscZreki").Value > 0, wrs.Cells("DGV_Towary_IloscZreki").Value, wrs.Cells("DGV_Towary_IloscJMpods").Value)
+                            NewPositionPW.Towar = JK_OPT_Sesja.CreateObject("CDN.Towary").Item("Twr_TwrID=" & CInt(wrs.Cells("DGV_Towary_id").Value))
+                            NewPositionPW.JM = wrs.Cells("DGV_Towary_JM_pods").Value
+                            NewPositionPW.CenaT = IIf(wrs.Cells("DGV_Towary_CenaZreki").Value > 0, wrs.Cells("DGV_Towary_CenaZreki").Value, wrs.Cells("DGV_Towary_Cena").Value)
                             Dim Magazyn As CDNHlmn.MagazynClass = JK_OPT_Sesja.CreateObject("CDN.Magazyny").Item("Mag_Symbol='" & wrs.Cells("DGV_Towary_Magazyn").Value & "'")
-                            NewPositionUsl.MagID = Magazyn.ID
+                            NewPositionPW.MagID = Magazyn.ID
                             If TypeOf (Me.TreeView_Receptury.SelectedNode) Is TreeNode And Lista_Zaznaczonych.Count = 0 Then
-                                NewPositionUsl.TowarOpis = "surowiec: " & JK_OPT_Sesja.CreateObject("CDN.Towary").Item("Twr_TwrID=" & CInt(wrs.Cells("DGV_Towary_IDsurowca").Value)).Kod & vbNewLine & "receptura: " & Me.TreeView_Receptury.SelectedNode.Text
+                                NewPositionPW.TowarOpis = "surowiec: " & JK_OPT_Sesja.CreateObject("CDN.Towary").Item("Twr_TwrID=" & CInt(wrs.Cells("DGV_Towary_IDsurowca").Value)).Kod & vbNewLine & "receptura: " & Me.TreeView_Receptury.SelectedNode.Text
                             Else
-                                NewPositionUsl.TowarOpis = "surowiec: " & JK_OPT_Sesja.CreateObject("CDN.Towary").Item("Twr_TwrID=" & CInt(wrs.Cells("DGV_Towary_IDsurowca").Value)).Kod & vbNewLine & "receptura: " & wrs.Cells("DGV_Towary_Receptura").Value
+                                NewPositionPW.TowarOpis = "surowiec: " & JK_OPT_Sesja.CreateObject("CDN.Towary").Item("Twr_TwrID=" & CInt(wrs.Cells("DGV_Towary_IDsurowca").Value)).Kod & vbNewLine & "receptura: " & wrs.Cells("DGV_Towary_Receptura").Value
                             End If
 
-                            Module_Form_Status.Form_Status_Dodaj_Opis("      dodaję pozycję: KOD: " & NewPositionUsl.TowarKod & ", Ilość: " & CStr(NewPositionUsl.Ilosc) & ", Cena: " & CStr(NewPositionUsl.CenaT), False, "", False, False)
+                            Module_Form_Status.Form_Status_Dodaj_Opis("      dodaję pozycję: KOD: " & NewPositionPW.TowarKod & ", Ilość: " & CStr(NewPositionPW.Ilosc) & ", Cena: " & CStr(NewPositionPW.CenaT), False, "", False, False)
                         Else
                         End If
                     Next

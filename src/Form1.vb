@@ -525,7 +525,7 @@ Public Class Form1
                 Try
                     JK_OPT_Sesja = JK_OPT_Login.CreateSession
 
-                    Dim Numerator_RW As New OP_KASBOLib.Numerator
+                    Dim Numerator_RW As OP_KASBOLib.Numerator
                     Module_Form_Status.Form_Status_Dodaj_Opis("Zakładam dokument RW...", False, "", False, False)
                     Dim DefDokumentuRW As Object = JK_OPT_Sesja.CreateObject("CDN.DefinicjeDokumentow").Item("DDf_Symbol='" & JK_Bibliotekax_4.JK_Rejestry.Rejestr_Odczytaj("Symbol dokumentu RW", False).ToString.Trim & "'")
                     Dim DokID_RW As CDNHlmn.DokumentHaMag = JK_OPT_Sesja.CreateObject("CDN.DokumentyHaMag").addnew
@@ -586,7 +586,7 @@ Public Class Form1
                     Module_Form_Status.Form_Status_Dodaj_Opis("#ZZapisałem dokument RW (" & DokID_RW.NumerPelny & ") do bazy.", False, "", False, False)
 
 
-                    Dim Numerator_PW As New OP_KASBOLib.Numerator
+                    Dim Numerator_PW As OP_KASBOLib.Numerator
                     Module_Form_Status.Form_Status_Dodaj_Opis("Zakładam dokument PW...", False, "", False, False)
                     Dim DefDokumentuPW As Object = JK_OPT_Sesja.CreateObject("CDN.DefinicjeDokumentow").Item("DDf_Symbol='" & JK_Bibliotekax_4.JK_Rejestry.Rejestr_Odczytaj("Symbol dokumentu PW", False).ToString.Trim & "'")
                     Dim DokID_PW As CDNHlmn.DokumentHaMag = JK_OPT_Sesja.CreateObject("CDN.DokumentyHaMag").addnew

@@ -13,7 +13,9 @@ if [ ! -f "$DANE/PG_VERSION" ]; then
   [ "$(id -u)" = 0 ] && chown postgres "$DANE"
   jako "$BIN/initdb" -D "$DANE" -U postgres -A trust -E UTF8 --locale=C.UTF-8 >/dev/null
 fi
-if ! jako "$BIN/pg_ctl" -D "$DANE" status >/dev/null 2>&1; then
+if ! "$BIN/pg_isready" -q -h localhost -p 5433; then
+  # lock files left by a server that no longer runs (their PID may now be another process)
+  rm -f "$DANE/postmaster.pid" /tmp/.s.PGSQL.5433.lock
   jako "$BIN/pg_ctl" -D "$DANE" -l "$DANE/log" -w -o "-p 5433 -k /tmp" start >/dev/null
 fi
 PSQL="env PGOPTIONS=-cclient_min_messages=warning $BIN/psql -h localhost -p 5433 -U postgres -v ON_ERROR_STOP=1 -q"
